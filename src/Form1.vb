@@ -5,6 +5,7 @@ Public Class Form1
 
     Public Sub shutdown()
         If MessageBox.Show("Are you sure you want to exit this Application?", "Confirm Exit", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.ServiceNotification) = DialogResult.OK Then 'ask if the user is sure to close
+            killer = True 'ends a file that is being processed, as Stop does
             Dispose() 'close the app
         End If
     End Sub
@@ -70,8 +71,8 @@ Public Class Form1
             ' stop.
             Call disableform()
             ' RunWorkerAsync throws while the worker is busy, so this loop is what keeps files
-            ' running one at a time. DoEvents lets Stop1_Click run and set killer. The 550 ms
-            ' sleep sets how often that flag is polled.
+            ' running one at a time. DoEvents lets Stop1_Click or shutdown run and set killer. The
+            ' 550 ms sleep sets how often that flag is polled.
             While BackgroundWorker1.IsBusy 'Binary Indefinite wait loop For the BackgroundWorker1 to end before starting the next command
                 If killer = False Then
                     Application.DoEvents()
@@ -86,10 +87,12 @@ Public Class Form1
                     GoTo HERE
                 End If
             End While
+            If IsDisposed Then Return 'the window was closed while this file ran
             AppendOutputText(vbCrLf + "Completed Processing: " + file + " at " + DateString + " - " + CStr(TimeOfDay)) 'Process ended date time
         Next
         AppendOutputText(vbCrLf + vbCrLf + "All Files have been processed - TASK COMPLETE.")
 HERE:
+        If IsDisposed Then Return 'closed by shutdown, which set killer
         AppendOutputText(vbCrLf + vbCrLf + "Processes Ended at " + DateString + " - " + CStr(TimeOfDay) + " - READY" + vbCrLf) 'Process ended date time
         Call enableform()
         Stop1.Enabled = False
@@ -333,8 +336,8 @@ HERE:
 
 
     ''' <summary>
-    ''' Set True by Stop1 and polled by the wait loop in startprocess, which resets it after each
-    ''' run.
+    ''' Set True by Stop1 and shutdown, and polled by the wait loop in startprocess, which resets
+    ''' it after each run.
     ''' </summary>
     Private WithEvents killer As Object
 

@@ -51,13 +51,27 @@ Public Class ProcessTests
         End Using
     End Sub
 
+    ''' <summary>HD video that keeps bmfcl busy, looped from ten seconds without encoding again.</summary>
+    Private Function MakeLongVideo(name As String, minutes As Integer) As String
+        Dim segment = Path.Combine(root, "segment.mov"), longVideo = Path.Combine(root, name)
+        Assert.Equal(0, Run("ffmpeg", $"-v error -f lavfi -i testsrc=duration=10:size=1280x720:rate=25 ""{segment}"""))
+        Assert.Equal(0, Run("ffmpeg", $"-v error -stream_loop {minutes * 6 - 1} -i ""{segment}"" -c copy ""{longVideo}"""))
+        Return longVideo
+    End Function
+
+    ''' <summary>Waits a moment for the processes to end, as nothing waits for taskkill.</summary>
+    Private Shared Function BmfclAndFfmpegEnd() As Boolean
+        Dim deadline = Date.Now.AddSeconds(5)
+        While (Running("bmfcl") OrElse Running("ffmpeg")) AndAlso Date.Now < deadline
+            Threading.Thread.Sleep(100)
+        End While
+        Return Not (Running("bmfcl") OrElse Running("ffmpeg"))
+    End Function
+
     <Fact>
     Public Sub StopEndsTheRunningVideoAndSkipsTheRest()
-        ' An hour of HD video, looped from ten seconds without encoding again, keeps bmfcl busy.
-        Dim segment = Path.Combine(root, "segment.mov"), longVideo = Path.Combine(root, "a long.mp4")
         Dim nextVideo = MakeVideo("b next.mp4", 45)
-        Assert.Equal(0, Run("ffmpeg", $"-v error -f lavfi -i testsrc=duration=10:size=1280x720:rate=25 ""{segment}"""))
-        Assert.Equal(0, Run("ffmpeg", $"-v error -stream_loop 359 -i ""{segment}"" -c copy ""{longVideo}"""))
+        Dim longVideo = MakeLongVideo("a long.mp4", 60)
         Using window As New Form1(), answer As New Dialogs(DialogResult.No), clicker As New Timer With {.Interval = 300}
             window.Show()
             window.CheckedListBox1.Items.AddRange({longVideo, nextVideo})
@@ -71,15 +85,31 @@ Public Class ProcessTests
             Assert.Contains("Processes Ended", window.OutputTextBox1.Text)
             Assert.DoesNotContain("TASK COMPLETE", window.OutputTextBox1.Text)
             Assert.False(File.Exists(Path.ChangeExtension(nextVideo, ".bif")))
-            ' Stop does not wait for taskkill, so the processes get a moment to end.
-            Dim deadline = Date.Now.AddSeconds(5)
-            While (Running("bmfcl") OrElse Running("ffmpeg")) AndAlso Date.Now < deadline
-                Threading.Thread.Sleep(100)
-            End While
-            Assert.False(Running("bmfcl") OrElse Running("ffmpeg"))
+            Assert.True(BmfclAndFfmpegEnd())
             Assert.True(window.Start1.Enabled AndAlso window.AddFolders1.Enabled AndAlso window.CheckedListBox1.Enabled)
             Assert.False(window.Stop1.Enabled)
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ClosingTheWindowWhileAVideoRunsEndsTheRun()
+        Dim nextVideo = MakeVideo("b next.mp4", 45)
+        Dim videos = {MakeLongVideo("a long.mp4", 10), nextVideo}
+        Using window As New Form1(), answer As New Dialogs(DialogResult.OK), closer As New Timer With {.Interval = 300}
+            window.Show()
+            window.CheckedListBox1.Items.AddRange(videos)
+            AddHandler closer.Tick, Sub()
+                                        If Not Running("ffmpeg") Then Return
+                                        closer.Stop()
+                                        window.Close()
+                                    End Sub
+            closer.Start()
+            window.Start1.PerformClick()
+
+            Assert.True(window.IsDisposed)
+            Assert.StartsWith("Confirm Exit", answer.Shown.Single())
+            Assert.True(BmfclAndFfmpegEnd())
+            Assert.False(videos.Any(Function(video) File.Exists(Path.ChangeExtension(video, ".bif"))))
+        End Using
+    End Sub
 End Class
