@@ -224,21 +224,20 @@ HERE:
         Dim fnameArray As String()
         Dim tempItem As String
 
-        ' Only the base names are kept, so they can be compared with the video names below.
+        ' Only the paths without extension are kept, so they can be compared with the videos below.
         fnameArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.bif", IO.SearchOption.AllDirectories)
         Dim l1 As Integer = fnameArray.Length
         For k As Integer = 0 To l1 - 1
-            fnameArray(k) = Path.GetFileNameWithoutExtension(fnameArray(k))
+            fnameArray(k) = Path.ChangeExtension(fnameArray(k), Nothing)
         Next
 
         mp4Array = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.mp4", IO.SearchOption.AllDirectories)
         Dim l2 As Integer = mp4Array.Length
         For i As Integer = 0 To l2 - 1
             tempItem = mp4Array(i)
-            ' Matches by name without extension against BIF files anywhere under the chosen
-            ' folder, so a.bif in one subfolder also hides a.mp4 in another. The comparison is
-            ' case sensitive: Movie.bif does not hide movie.mp4.
-            If Not fnameArray.Contains(Path.GetFileNameWithoutExtension(tempItem)) Then
+            ' Matches by path without extension, so only a BIF beside the video hides it. Case
+            ' is ignored, as in Windows file names: Movie.bif hides movie.mp4.
+            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
@@ -247,7 +246,7 @@ HERE:
         Dim l3 As Integer = movArray.Length
         For i As Integer = 0 To l3 - 1
             tempItem = movArray(i)
-            If Not fnameArray.Contains(Path.GetFileNameWithoutExtension(tempItem)) Then
+            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
@@ -256,7 +255,7 @@ HERE:
         Dim l4 As Integer = wmvArray.Length
         For i As Integer = 0 To l4 - 1
             tempItem = wmvArray(i)
-            If Not fnameArray.Contains(Path.GetFileNameWithoutExtension(tempItem)) Then
+            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
@@ -265,7 +264,7 @@ HERE:
         Dim l5 As Integer = m4vArray.Length
         For i As Integer = 0 To l5 - 1
             tempItem = m4vArray(i)
-            If Not fnameArray.Contains(Path.GetFileNameWithoutExtension(tempItem)) Then
+            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
@@ -274,7 +273,7 @@ HERE:
         Dim l6 As Integer = mkvArray.Length
         For i As Integer = 0 To l6 - 1
             tempItem = mkvArray(i)
-            If Not fnameArray.Contains(Path.GetFileNameWithoutExtension(tempItem)) Then
+            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next

@@ -25,7 +25,7 @@ Public Class WindowTests
     <Fact>
     Public Sub AddFoldersListsEachVideoWithoutABif()
         Dim videos = {"a.mp4", "b.mov", "c.wmv", Path.Combine("sub", "d.m4v"), "e.mkv"}.Select(Function(name) Path.Combine(root, name)).ToArray()
-        MakeFiles(videos.Concat({Path.Combine(root, "f.mp4"), Path.Combine(root, "other", "f.bif"), Path.Combine(root, "notes.txt")}))
+        MakeFiles(videos.Concat({Path.Combine(root, "f.mp4"), Path.Combine(root, "f.bif"), Path.Combine(root, "notes.txt")}))
         ' The root of a drive is refused.
         window.FolderBrowserDialog1.SelectedPath = Path.GetPathRoot(root)
         Using answer As New Dialogs(), closer As New Timer With {.Interval = 200}
