@@ -141,7 +141,6 @@ HERE:
         t2.SetToolTip(UncheckAll1, "This Unchecks all files in the list.")
         t2.SetToolTip(RemoveSelected1, "This Removes all Checked Files from the list.")
         'end tooltip
-        Dim killer As Boolean = False
         Stop1.Enabled = False 'Disable the Stop Button to avoid odd results
         'These 2 Dictionaries supply the items for the start time and thumbnail size lists.
         Dim startTimes = New Dictionary(Of String, String)
@@ -338,7 +337,7 @@ HERE:
     ''' Set True by Stop1 and shutdown, and polled by the wait loop in startprocess, which resets
     ''' it after each run.
     ''' </summary>
-    Private WithEvents killer As Object
+    Private killer As Boolean
 
     Private Sub Stop1_Click(sender As Object, e As EventArgs) Handles Stop1.Click
         killer = True 'set killer to true
