@@ -48,23 +48,17 @@ Public Class Form1
         Dim startdir As String = Application.StartupPath 'Gets the folder that the app is running from
         Dim setpath As String = "cd """ + startdir + """ &"
         Dim FrameSize As String = "-m " + thumbsize + " "
-        Dim FileName As String = ""
         Dim FrameSec As String = "-t " + frameSecStart + " "
         Dim item As Object
-        Dim files As String
-        Dim exit1 As String = "exit"
         ' Every listed item is run, checked or not. The list is sorted, so files run in path order
         ' rather than the order they were added.
         For Each item In CheckedListBox1.Items
-            files = item.ToString
-            Dim file, filen As String
-            file = files
-            filen = Path.GetDirectoryName(file)
+            Dim file As String = item.ToString
             ' Example: with thumb key "1", start key "0", the app in C:\App and D:\V\a.mp4, this
             ' gives cd "C:\App" &bmfcl -m 1 -t 0 "D:\V\a.mp4" &exit. The cd lets bmfcl be found in
             ' the app folder. The trailing exit ends the cmd /k shell so the waiting Shell call
             ' can return.
-            Dim Command As String = setpath + "bmfcl " + FrameSize + FileName + FrameSec + """" + file + """ &" + exit1
+            Dim Command As String = setpath + "bmfcl " + FrameSize + FrameSec + """" + file + """ &exit"
             BackgroundWorker1.RunWorkerAsync(Command) 'Start the scripts Command line argument in a background thread with the BackgroundWorker1 object
             AppendOutputText(vbCrLf + vbCrLf + "Currently Processing file: " + file + "   Please Wait...")
             ' This is called for every file, while enableform runs only once, after the loop or a
