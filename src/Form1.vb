@@ -214,59 +214,53 @@ HERE:
         Dim wmvArray As String()
         Dim m4vArray As String()
         Dim mkvArray As String()
-        Dim fnameArray As String()
+        Dim bifArray As String()
         Dim tempItem As String
 
         ' Only the paths without extension are kept, so they can be compared with the videos below.
-        fnameArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.bif", IO.SearchOption.AllDirectories)
-        Dim l1 As Integer = fnameArray.Length
-        For k As Integer = 0 To l1 - 1
-            fnameArray(k) = Path.ChangeExtension(fnameArray(k), Nothing)
+        bifArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.bif", IO.SearchOption.AllDirectories)
+        For k As Integer = 0 To bifArray.Length - 1
+            bifArray(k) = Path.ChangeExtension(bifArray(k), Nothing)
         Next
 
         mp4Array = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.mp4", IO.SearchOption.AllDirectories)
-        Dim l2 As Integer = mp4Array.Length
-        For i As Integer = 0 To l2 - 1
+        For i As Integer = 0 To mp4Array.Length - 1
             tempItem = mp4Array(i)
             ' Matches by path without extension, so only a BIF beside the video hides it. Case
             ' is ignored, as in Windows file names: Movie.bif hides movie.mp4.
-            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
+            If Not bifArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
 
         movArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.mov", IO.SearchOption.AllDirectories)
-        Dim l3 As Integer = movArray.Length
-        For i As Integer = 0 To l3 - 1
+        For i As Integer = 0 To movArray.Length - 1
             tempItem = movArray(i)
-            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
+            If Not bifArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
 
         wmvArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.wmv", IO.SearchOption.AllDirectories)
-        Dim l4 As Integer = wmvArray.Length
-        For i As Integer = 0 To l4 - 1
+        For i As Integer = 0 To wmvArray.Length - 1
             tempItem = wmvArray(i)
-            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
+            If Not bifArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
 
         m4vArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.m4v", IO.SearchOption.AllDirectories)
-        Dim l5 As Integer = m4vArray.Length
-        For i As Integer = 0 To l5 - 1
+        For i As Integer = 0 To m4vArray.Length - 1
             tempItem = m4vArray(i)
-            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
+            If Not bifArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
 
         mkvArray = IO.Directory.GetFiles(FolderBrowserDialog1.SelectedPath, "*.mkv", IO.SearchOption.AllDirectories)
-        Dim l6 As Integer = mkvArray.Length
-        For i As Integer = 0 To l6 - 1
+        For i As Integer = 0 To mkvArray.Length - 1
             tempItem = mkvArray(i)
-            If Not fnameArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
+            If Not bifArray.Contains(Path.ChangeExtension(tempItem, Nothing), StringComparer.OrdinalIgnoreCase) Then
                 CheckedListBox1.Items.Add(tempItem)
             End If
         Next
