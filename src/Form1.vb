@@ -270,13 +270,13 @@ HERE:
         FolderBrowserDialog1.RootFolder = System.Environment.SpecialFolder.MyComputer
         FolderBrowserDialog1.ShowNewFolderButton = False
         FolderBrowserDialog1.Description = "Please select a Folder with your Video Files in them that you would like to create BIF files for." + vbCrLf + "NOTE: If a BIF file already exists for the video file it will not be added to your list." + vbCrLf + "WARNING! Do NOT select the ROOT of any drive. Please select a folder inside of your drive." 'Opens up the folder browser dialog
-        Dim r1 As DialogResult = FolderBrowserDialog1.ShowDialog() 'same as above but assigns a variable to determine user options
+        Dim rfolder As DialogResult = FolderBrowserDialog1.ShowDialog() 'same as above but assigns a variable to determine user options
         ' A path equals its own root only for a drive root. For example, C:\ equals
         ' GetPathRoot("C:\"), while C:\Videos has root C:\ and passes. This test runs before the
         ' Cancel test.
         If FolderBrowserDialog1.SelectedPath <> "" AndAlso FolderBrowserDialog1.SelectedPath = Path.GetPathRoot(FolderBrowserDialog1.SelectedPath) Then
             MessageBox.Show("You cannot choose the ROOT of any Drive." + vbCrLf + "Please select a folder inside of your drive. Try Again.", "You Have Made An Invalid Selection", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-        ElseIf r1 <> Windows.Forms.DialogResult.Cancel Then
+        ElseIf rfolder <> Windows.Forms.DialogResult.Cancel Then
             Call loadFiles()
         End If
     End Sub
@@ -290,9 +290,9 @@ HERE:
         videoFileDialog.Multiselect = True
         Dim rfile As DialogResult = videoFileDialog.ShowDialog() 'Open the file dialog so the user can choose their video file
         If rfile = System.Windows.Forms.DialogResult.OK Then 'If the user clicks Open at the file dialog then process the open file
-            Dim strThisDir As String
-            For Each strThisDir In videoFileDialog.FileNames
-                CheckedListBox1.Items.Add(strThisDir)
+            Dim strThisFile As String
+            For Each strThisFile In videoFileDialog.FileNames
+                CheckedListBox1.Items.Add(strThisFile)
             Next
         End If
 
