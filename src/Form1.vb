@@ -346,7 +346,7 @@ HERE:
         ' Closing is always cancelled here. shutdown disposes the form only when the user picks
         ' OK.
         e.Cancel = True
-        Call Shutdown()
+        Call shutdown()
     End Sub
 
     Private Sub AboutBifVideoFileCreatorToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles AboutBifVideoFileCreatorToolStripMenuItem1.Click
